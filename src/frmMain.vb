@@ -104,7 +104,7 @@ Public Class frmMain
                     strGoogleLink = "http://www.google.com/cse?cx=YOUR_CSE_ID&cof=FORID:1&q=" + _
 GlobalReplace(strKeyword, "+")
                 Else
-                    strGoogleLink = "http://www.google.com/#hl=en&q=" + _
+                    strGoogleLink = "http://www.google.com/search?hl=en&q=" + _
                    GlobalReplace(strKeyword, "+") + _
                    "&aq=f&oq=&aqi=&fp=0k1C0PXk7Hc"
 
@@ -249,7 +249,7 @@ GlobalReplace(strKeyword, "+")
         ShowBrowserWindows(True)
         wbSearchEngineMode = enumSearchEngineMode.KeywordSearch
         LoadBrowserComboBox()
-        cbBrowser.SelectedValue = "Login"
+        cbBrowser.SelectedItem = "Login"
         UpdateVisibleBrowser()
         ' Covers characters 0 to 5, the whole "Donate" text of the label.
         LinkLabel1.Links.Add(0, 6, "http://www.softwarevendor.example/donate.html")
@@ -342,6 +342,8 @@ GlobalReplace(strKeyword, "+")
             'Find the previously searched point with one increment added. (+1)
 
             intFoundHub = elementBody.InnerHtml.IndexOf(starttext, intFoundHub + 1)
+            'Add the subpath to the collection
+            lbAllHubs.Items.Add(strHubLink)
             ' IndexOf gives -1 when no later row exists, which is below any earlier position, so
             ' this also ends the loop.
             If intFoundHub < intLastLocation Then
@@ -349,8 +351,6 @@ GlobalReplace(strKeyword, "+")
                 Exit While
             End If
 
-            'Add the subpath to the collection
-            lbAllHubs.Items.Add(strHubLink)
             intLastLocation = intFoundHub
         End While
         'Bubble sort the hubs into ascending order
@@ -605,7 +605,7 @@ GlobalReplace(strKeyword, "+")
         ' A placeholder. LoadAllHubsFromInternet clears the list before loading.
         lbAllHubs.Items.Add("Loading...")
 
-        cbBrowser.SelectedValue = "Login"
+        cbBrowser.SelectedItem = "Login"
         Application.DoEvents()
         Refresh()
         Application.DoEvents()
@@ -741,7 +741,7 @@ GlobalReplace(strKeyword, "+")
         'Search for the URL in Google (not the keyword)
         wbSearchEngineMode = enumSearchEngineMode.URLSearch
         ' Always google.com, whatever engine is selected. The hub URL is appended as is.
-        Dim strGoogleLink As String = "http://www.google.com/#hl=en&source=hp&q=" & strURL
+        Dim strGoogleLink As String = "http://www.google.com/search?hl=en&source=hp&q=" & strURL
         wbSearchEngine.Navigate(strGoogleLink)
 
     End Sub
