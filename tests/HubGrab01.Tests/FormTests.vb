@@ -15,11 +15,11 @@ Public Class FormTests
 
     ''' <summary>Runs action on the first open form of type T once it is shown, e.g. to close a
     ''' dialog that the form opens with ShowDialog.</summary>
-    Friend Shared Sub WhenOpen(Of T As Form)(ByVal action As Action(Of T))
+    Friend Shared Sub WhenOpen(Of T As Form)(ByVal action As Action(Of T), Optional ByVal typeName As String = Nothing)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
-                Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) typeName Is Nothing OrElse f.GetType().Name = typeName)
                 If dialog IsNot Nothing AndAlso dialog.Visible Then
                     timer.Dispose()
                     action(dialog)
@@ -32,6 +32,17 @@ Public Class FormTests
     Sub StartShowsGoogleAndTheBrowsers()
         Assert.True(form.GoogleToolStripMenuItem.Checked)
         Assert.Equal({"Browser", "Search Engine", "Login"}, form.cbBrowser.Items.Cast(Of String)())
+        Assert.Equal("Login", form.cbBrowser.SelectedItem)
+        Assert.True(form.wbAllHubs.Visible)
+        Assert.False(form.wbSearchEngine.Visible)
+    End Sub
+
+    <Fact>
+    Sub BrowserComboShowsTheChosenBrowser()
+        form.cbBrowser.SelectedItem = "Search Engine"
+        Assert.True(form.wbSearchEngine.Visible)
+        Assert.False(form.wbAllHubs.Visible)
+        Assert.False(form.wbInCodeVisible.Visible)
     End Sub
 
     <Fact>
