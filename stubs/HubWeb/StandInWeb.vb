@@ -1,7 +1,8 @@
 ' Stand-in for hubpages.com and the search engines (www.google.com, www.google.co.in and
-' search.yahoo.com), which can't be had here. A small web server on loopback that the program's
-' browsers reach as their HTTP proxy; it answers by the host and path asked for, from a folder of
-' hub files. Sign-in is not rebuilt: the signed-in author is named when it starts.
+' search.yahoo.com), which can't be had here. A small web server that the program's browsers reach
+' on 127.0.0.1 as their HTTP proxy; it answers by the host and path asked for, from a folder of hub
+' files. Sign-in is not rebuilt: the signed-in author is named when it starts. Mono's HttpListener
+' serves other hosts' requests only under a wildcard prefix, so it listens on every interface.
 '
 ' A hub file is named after the hub's URL subpath (NAME.txt) and holds header lines, a blank line,
 ' then the hub's text:
