@@ -7,6 +7,5 @@ Public Class frmConfig
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         config.UseBlackleInsteadOfGoogle = chkUseBlackle.Checked
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.Close()
     End Sub
 End Class
