@@ -197,7 +197,7 @@ GlobalReplace(strKeyword, "+")
                 ' The scan is bounded by the first </div> after the tag list. The loop stops when
                 ' the next anchor lies past it or none is left.
                 intStart = direct.IndexOf("<ul id=""nav_tags"">")
-                intEnd = direct.IndexOf("</div>", intStart)
+                If intStart <> -1 Then intEnd = direct.IndexOf("</div>", intStart)
                 Do While ((intStart < intEnd) And (intStart <> -1))
 
                     intStart = direct.IndexOf("a href=", intStart)
@@ -506,7 +506,7 @@ GlobalReplace(strKeyword, "+")
         Dim s1 As String
         Dim iLoop As Integer
         Try
-            sfdHubList.ShowDialog()
+            If sfdHubList.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim strFileName As String
             strFileName = sfdHubList.FileName
             ExportData = New System.IO.StreamWriter(strFileName)
@@ -639,8 +639,8 @@ GlobalReplace(strKeyword, "+")
         Dim s1 As String
         Dim iLoop As Integer
         Try
-            ' Relative "Results" folder. If it is missing the writer throws, the empty Catch
-            ' swallows the error and nothing is written for this hub.
+            ' Relative "Results" folder, made here if it is missing.
+            System.IO.Directory.CreateDirectory("Results")
             ExportData = New System.IO.StreamWriter("Results/" & strFileName & " results.txt")
             For iLoop = 0 To lbKeywordHits.Items.Count - 1
                 Try
@@ -651,7 +651,7 @@ GlobalReplace(strKeyword, "+")
                 End Try
             Next
         Catch ex As Exception
-
+            MsgBox("Could not save the results for " & strFileName & ": " & ex.Message, MsgBoxStyle.Critical)
         Finally
             Try
                 ExportData.Close()

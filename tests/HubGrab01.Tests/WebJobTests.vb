@@ -75,10 +75,12 @@ Public Class WebJobTests
         Return Function() text
     End Function
 
-    ''' <summary>Closes the next file dialog once it shows: the form reads the FileName that the
-    ''' test set, whatever button closes it.</summary>
-    Private Shared Sub CloseFileDialog()
-        FormTests.WhenOpen(Of Form)(Sub(dialog) dialog.Close(), "DialogForm")
+    ''' <summary>Closes the next file dialog once it shows: OK accepts the FileName that the test
+    ''' set, any other result cancels.</summary>
+    Private Shared Sub CloseFileDialog(Optional ByVal result As DialogResult = DialogResult.OK)
+        FormTests.WhenOpen(Of Form)(Sub(dialog)
+                                        If result = DialogResult.OK Then dialog.AcceptButton.PerformClick() Else dialog.Close()
+                                    End Sub, "DialogForm")
     End Sub
 
     Private Sub ReadKeywords(ByVal hub As String)
@@ -100,6 +102,9 @@ Public Class WebJobTests
         Raise(form.txtURLPrompt, "OnDoubleClick")
         ReadKeywords("Their-Garden-Hub")
         Assert.Equal({"roses", "garden"}, form.lbKeywords.Items.Cast(Of String)())
+        ' A page without the tag list leaves the list empty.
+        ReadKeywords("Gone-Hub")
+        Assert.Empty(form.lbKeywords.Items)
     End Sub
 
     <Fact>
@@ -147,6 +152,10 @@ Public Class WebJobTests
         CloseFileDialog()
         form.SaveToolStripMenuItem.PerformClick()
         Assert.Equal({"b-hub", "a-hub"}, File.ReadAllLines("HubList.txt"))
+        form.lbAllHubs.Items.Add("c-hub")
+        CloseFileDialog(DialogResult.Cancel)
+        form.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal({"b-hub", "a-hub"}, File.ReadAllLines("HubList.txt"))
         form.lbAllHubs.Items.Clear()
         form.ofdHubList.FileName = Path.Combine(folder, "HubList.txt")
         CloseFileDialog()
@@ -167,7 +176,6 @@ Public Class WebJobTests
         File.WriteAllLines("HubList.txt", {"My-Java-Hub", "My-Tea-Hub"})
         File.WriteAllLines("My-Java-Hub.txt", {"roses", "java"})
         File.WriteAllLines("My-Tea-Hub.txt", {"green tea"})
-        Directory.CreateDirectory("Results")
         form.ofdHubList.FileName = Path.Combine(folder, "HubList.txt")
         CloseFileDialog()
         form.CheckAllKeywordsOnAllHubsToolStripMenuItem.PerformClick()
