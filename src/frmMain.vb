@@ -58,6 +58,8 @@ Public Class frmMain
                 wbInCodeVisible.Navigate(txtURL.Text)
 
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                HideStatus()
             End Try
             ' Navigate returns before the page loads. The list is filled later in
             ' wbInCodeVisible_DocumentCompleted.
@@ -102,10 +104,10 @@ Public Class frmMain
                 strCurrentSearchEngine = "google.com"
                 If config.UseBlackleInsteadOfGoogle Then
                     strGoogleLink = "http://www.google.com/cse?cx=YOUR_CSE_ID&cof=FORID:1&q=" + _
-GlobalReplace(strKeyword, "+")
+GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
                 Else
                     strGoogleLink = "http://www.google.com/search?hl=en&q=" + _
-                   GlobalReplace(strKeyword, "+") + _
+                   GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+") + _
                    "&aq=f&oq=&aqi=&fp=0k1C0PXk7Hc"
 
 
@@ -113,12 +115,12 @@ GlobalReplace(strKeyword, "+")
             Case enumSearchEngine.yahoo
                 strCurrentSearchEngine = "yahoo.com"
                 strGoogleLink = "http://search.yahoo.com/search;_ylt=A0oGkwK74UdKIHYBPAxXNyoA?p=" + _
-               GlobalReplace(strKeyword, "+") + _
+               GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+") + _
                "&y=Search&fr=my-myy&fr2=sb-top&sao=1"
             Case enumSearchEngine.google_IN
                 strCurrentSearchEngine = "google.co.in"
                 strGoogleLink = "http://www.google.co.in/search?hl=en&q=" + _
-              GlobalReplace(strKeyword, "+") + _
+              GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+") + _
               "&btnG=Search&meta=&aq=f&oq="
             Case enumSearchEngine.unknown
                 Throw New Exception("ScanForSearchEngineLinks: Invalid Search Engine (" & currentSearchEngine & ")")
@@ -211,8 +213,7 @@ GlobalReplace(strKeyword, "+")
 
                 Loop
             Else
-                ' This message goes into the same list that ProcessKeywords and SaveKeywords read.
-                lbKeywords.Items.Add("Error scanning for keywords: " & ex.Message)
+                MsgBox("Error scanning for keywords: " & ex.Message, MsgBoxStyle.Critical)
             End If
         End Try
 
@@ -485,7 +486,7 @@ GlobalReplace(strKeyword, "+")
                     lbAllHubs.Items.Add(strHub)
                 Loop
             Catch ex As Exception
-
+                MsgBox("Could not read " & strFileName & ": " & ex.Message, MsgBoxStyle.Critical)
             End Try
         Catch ex As Exception
 

@@ -29,7 +29,9 @@ Namespace Skybound.Gecko
             End Get
         End Property
 
+        ''' <summary>Throws at once for an address that is not an absolute URI.</summary>
         Public Sub Navigate(ByVal url As String)
+            Dim address As New Uri(url)
             Dim context As SynchronizationContext = If(SynchronizationContext.Current, New SynchronizationContext())
             ThreadPool.QueueUserWorkItem(
                 Sub(state)
@@ -37,17 +39,17 @@ Namespace Skybound.Gecko
                     Try
                         Using client As New WebClient()
                             client.Encoding = System.Text.Encoding.UTF8
-                            html = BodyOf(client.DownloadString(url))
+                            html = BodyOf(client.DownloadString(address))
                         End Using
                     Catch ex As Exception
                         html = ex.Message
                     End Try
-                    context.Post(Sub(s) Complete(url, html), Nothing)
+                    context.Post(Sub(s) Complete(address, html), Nothing)
                 End Sub)
         End Sub
 
-        Private Sub Complete(ByVal url As String, ByVal html As String)
-            _url = New Uri(url)
+        Private Sub Complete(ByVal address As Uri, ByVal html As String)
+            _url = address
             _document = New GeckoDocument(html)
             Invalidate()
             RaiseEvent DocumentCompleted(Me, EventArgs.Empty)

@@ -97,8 +97,10 @@ Public Class WebJobTests
 
     <Fact>
     Sub ReadKeywordsFromAnotherAuthorsHubOnlyAfterTheSwitch()
+        Dim message = AnswerMessageBox()
         ReadKeywords("Their-Garden-Hub")
-        Assert.StartsWith("Error scanning for keywords: ", form.lbKeywords.Items.Cast(Of String)().Single())
+        Assert.StartsWith("Error scanning for keywords: ", message())
+        Assert.Empty(form.lbKeywords.Items)
         Raise(form.txtURLPrompt, "OnDoubleClick")
         ReadKeywords("Their-Garden-Hub")
         Assert.Equal({"roses", "garden"}, form.lbKeywords.Items.Cast(Of String)())
