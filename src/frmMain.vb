@@ -134,12 +134,12 @@ GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
     End Sub
 
     Private Function GlobalReplace(ByVal strKeyword As String, ByVal strReplaceWith As String) As String
-        Dim intRelplaceIteration As Integer
+        Dim intReplaceIteration As Integer
 
         ' Every space becomes the separator, e.g. "java inheritance tutorial" with "+" gives
         ' "java+inheritance+tutorial".
         GlobalReplace = strKeyword
-        For intRelplaceIteration = 1 To 1000
+        For intReplaceIteration = 1 To 1000
             GlobalReplace = GlobalReplace.Replace(" ", strReplaceWith)
         Next
     End Function
@@ -151,8 +151,8 @@ GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
         Dim intNewKeywordEndPosition As Integer
         Dim document As GeckoDocument = wbInCodeVisible.Document
         elementBody = document.Body
-        Dim direct As String = elementBody.InnerHtml
-        txtHtml.Text = direct
+        Dim documentText As String = elementBody.InnerHtml
+        txtHtml.Text = documentText
 
         lbKeywords.BackColor = Color.White
         ' The fallback in Catch is reached through exceptions. When a marker is missing, IndexOf
@@ -162,33 +162,33 @@ GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
             lbKeywords.Items.Clear()
             intStart = 1
             'Find my keywords, prepare for skip later
-            intStart = direct.IndexOf("nav_tags_edit")
+            intStart = documentText.IndexOf("nav_tags_edit")
             'Find the first user's keyword
-            intStart = direct.IndexOf("id=""tagd_", intStart)
+            intStart = documentText.IndexOf("id=""tagd_", intStart)
             'Keywords start after this:  >
-            intStart = direct.IndexOf(">", intStart)
+            intStart = documentText.IndexOf(">", intStart)
             'Actual keyword begins after that point:   intStart + 1
             intStart = intStart + 1
             'Keywords end here
-            intEnd = direct.IndexOf("</a>", intStart)
+            intEnd = documentText.IndexOf("</a>", intStart)
             'Store keyword in list box
-            lbKeywords.Items.Add(direct.Substring(intStart, intEnd - intStart))
+            lbKeywords.Items.Add(documentText.Substring(intStart, intEnd - intStart))
 
             'Get next keyword if any exist
-            intStart = direct.IndexOf("id=""tagd_", intStart)
+            intStart = documentText.IndexOf("id=""tagd_", intStart)
             ' IndexOf returns -1 once no further tag anchor exists, which ends the loop.
             Do Until (intStart <= 0)
                 'Keywords start after this:  >
-                intStart = direct.IndexOf(">", intStart)
+                intStart = documentText.IndexOf(">", intStart)
                 'Actual keyword begins after that point:   intStart + 1
                 intStart = intStart + 1
                 'Keywords end here
-                intEnd = direct.IndexOf("</a>", intStart)
+                intEnd = documentText.IndexOf("</a>", intStart)
                 'Store keyword in list box
-                lbKeywords.Items.Add(direct.Substring(intStart, intEnd - intStart))
+                lbKeywords.Items.Add(documentText.Substring(intStart, intEnd - intStart))
 
                 'Get next keyword if any exist
-                intStart = direct.IndexOf("id=""tagd_", intStart)
+                intStart = documentText.IndexOf("id=""tagd_", intStart)
             Loop
         Catch ex As Exception
             'No keywords were found belonging to this user so 
@@ -198,18 +198,18 @@ GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
                 intStart = 1
                 ' The scan is bounded by the first </div> after the tag list. The loop stops when
                 ' the next anchor lies past it or none is left.
-                intStart = direct.IndexOf("<ul id=""nav_tags"">")
-                If intStart <> -1 Then intEnd = direct.IndexOf("</div>", intStart)
+                intStart = documentText.IndexOf("<ul id=""nav_tags"">")
+                If intStart <> -1 Then intEnd = documentText.IndexOf("</div>", intStart)
                 Do While ((intStart < intEnd) And (intStart <> -1))
 
-                    intStart = direct.IndexOf("a href=", intStart)
-                    intStart = direct.IndexOf(">", intStart)
-                    intNewKeywordEndPosition = direct.IndexOf("<", intStart)
+                    intStart = documentText.IndexOf("a href=", intStart)
+                    intStart = documentText.IndexOf(">", intStart)
+                    intNewKeywordEndPosition = documentText.IndexOf("<", intStart)
                     ' Takes the text between the anchor's > and the next <, trimmed. For <a
                     ' href="...">java </a> this gives "java".
-                    lbKeywords.Items.Add(direct.Substring(intStart + 1, intNewKeywordEndPosition - intStart - 1).Trim())
+                    lbKeywords.Items.Add(documentText.Substring(intStart + 1, intNewKeywordEndPosition - intStart - 1).Trim())
                     'Move start position forward
-                    intStart = direct.IndexOf("a href=", intNewKeywordEndPosition)
+                    intStart = documentText.IndexOf("a href=", intNewKeywordEndPosition)
 
                 Loop
             Else
@@ -242,7 +242,7 @@ GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
         AboutBox1.Show()
     End Sub
 
-    Private Sub frmHubGrab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Set on every start, so Google searches use the custom search link unless it is changed
         ' later.
         config.UseBlackleInsteadOfGoogle = True
