@@ -48,7 +48,7 @@ Public Class frmMain
     Dim currentSearchEngine As enumSearchEngine
 
     Private Sub cmdCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCheck.Click
-        If txtURL.Text.ToString.Trim.Length > 0 Then
+        If txtURL.Text.Trim.Length > 0 Then
             DisplayStatus("Reading keywords from hub...")
             lbKeywordHits.Items.Clear()
             lbKeywords.Visible = False
@@ -432,7 +432,6 @@ GlobalReplace(System.Net.WebUtility.UrlEncode(strKeyword), "+")
                 blnWaitForGoogle = False
             Case enumSearchEngineMode.URLSearch
                 documentText = elementBody.InnerHtml
-                strURL = txtURL.Text.Trim
                 ' The hub counts as indexed when this English phrase is absent from the page.
                 intURLLocation = documentText.IndexOf("No results found for")
                 intTotalKeywordCount = intTotalKeywordCount + 1
